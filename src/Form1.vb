@@ -183,16 +183,16 @@ Public Class Form1
         End If
     End Sub
 
-    Private Sub PictureBox7_Click(sender As Object, e As EventArgs)
+    Private Sub PictureBox7_Click(sender As Object, e As EventArgs) Handles PictureBox7.Click
         Process.Start("https://dns.norton.com/")
     End Sub
 
-    Private Sub PictureBox7_MouseLeave(sender As Object, e As EventArgs)
+    Private Sub PictureBox7_MouseLeave(sender As Object, e As EventArgs) Handles PictureBox7.MouseLeave
         Cursor = Cursors.Default
         Label1.Text = ""
     End Sub
 
-    Private Sub PictureBox7_MouseHover(sender As Object, e As EventArgs)
+    Private Sub PictureBox7_MouseHover(sender As Object, e As EventArgs) Handles PictureBox7.MouseHover
         Cursor = Cursors.Hand
         Label1.Text = "Go To Norton ConnectSafe Website"
     End Sub

@@ -101,4 +101,15 @@ Public Class Form1Tests
         Assert.Null(ClickAndAnswer("PictureBox3", DialogResult.No))
         Assert.False(File.Exists("fileName.bat"))
     End Sub
+
+    <Fact>
+    Public Sub TheStripLinksToTheWebsite()
+        Raise("PictureBox7", "OnMouseHover")
+        Assert.StartsWith("Go To ", form.Controls("Label1").Text)
+        Raise("PictureBox7", "OnMouseLeave")
+        Assert.Equal("", form.Controls("Label1").Text)
+        Dim launch = ClickAndAnswer("PictureBox7", DialogResult.None)
+        Assert.IsType(Of Win32Exception)(launch)
+        Assert.Contains("PictureBox7_Click", launch.StackTrace)
+    End Sub
 End Class
