@@ -56,21 +56,25 @@ Public Class Form1
 
             ' A relative path, so the file lands in the current working directory and each click
             ' overwrites the same script.
-            System.IO.File.WriteAllText("fileName.bat", sb.ToString)
+            Try
+                System.IO.File.WriteAllText("fileName.bat", sb.ToString)
 
-            Dim StartInfo As New ProcessStartInfo
-            Dim proc As New Process
-            With StartInfo
-                ' Shell execute must be on for the "runas" verb to raise the elevation prompt.
-                ' Declining that prompt makes Process.Start throw a Win32Exception.
-                .UseShellExecute = True
-                .FileName = "fileName.bat"
-                .WindowStyle = ProcessWindowStyle.Normal
-                .Verb = "runas"
-            End With
+                Dim StartInfo As New ProcessStartInfo
+                Dim proc As New Process
+                With StartInfo
+                    ' Shell execute must be on for the "runas" verb to raise the elevation prompt.
+                    ' Declining that prompt makes Process.Start throw a Win32Exception.
+                    .UseShellExecute = True
+                    .FileName = "fileName.bat"
+                    .WindowStyle = ProcessWindowStyle.Normal
+                    .Verb = "runas"
+                End With
 
-            ' Returns as soon as the script starts; the form does not wait for netsh to finish.
-            proc = Process.Start(StartInfo)
+                ' Returns as soon as the script starts; the form does not wait for netsh to finish.
+                proc = Process.Start(StartInfo)
+            Catch ex As Exception When TypeOf ex Is ComponentModel.Win32Exception OrElse TypeOf ex Is IOException OrElse TypeOf ex Is UnauthorizedAccessException
+                MsgBox(ex.Message, vbExclamation, "Settings not changed")
+            End Try
 
         End If
 
@@ -161,24 +165,27 @@ Public Class Form1
             sb.AppendLine("  netsh interface ip set dns name=""%%l"" dhcp")
             sb.AppendLine("    )")
             sb.AppendLine("")
-            sb.AppendLine("netsh interface ip set dns name=""%%l"" dhcp")
             sb.AppendLine(")")
             sb.AppendLine("")
             sb.AppendLine("ipconfig /flushdns")
             sb.AppendLine("start /b """" cmd /c del ""%~f0""&exit /b")
 
-            System.IO.File.WriteAllText("fileName.bat", sb.ToString)
+            Try
+                System.IO.File.WriteAllText("fileName.bat", sb.ToString)
 
-            Dim StartInfo As New ProcessStartInfo
-            Dim proc As New Process
-            With StartInfo
-                .UseShellExecute = True
-                .FileName = "fileName.bat"
-                .WindowStyle = ProcessWindowStyle.Normal
-                .Verb = "runas"
-            End With
+                Dim StartInfo As New ProcessStartInfo
+                Dim proc As New Process
+                With StartInfo
+                    .UseShellExecute = True
+                    .FileName = "fileName.bat"
+                    .WindowStyle = ProcessWindowStyle.Normal
+                    .Verb = "runas"
+                End With
 
-            proc = Process.Start(StartInfo)
+                proc = Process.Start(StartInfo)
+            Catch ex As Exception When TypeOf ex Is ComponentModel.Win32Exception OrElse TypeOf ex Is IOException OrElse TypeOf ex Is UnauthorizedAccessException
+                MsgBox(ex.Message, vbExclamation, "Settings not changed")
+            End Try
 
         End If
     End Sub
@@ -226,18 +233,22 @@ Public Class Form1
             sb.AppendLine("start /b """" cmd /c del ""%~f0""&exit /b")
             sb.AppendLine(":EOF")
 
-            System.IO.File.WriteAllText("fileName.bat", sb.ToString)
+            Try
+                System.IO.File.WriteAllText("fileName.bat", sb.ToString)
 
-            Dim StartInfo As New ProcessStartInfo
-            Dim proc As New Process
-            With StartInfo
-                .UseShellExecute = True
-                .FileName = "fileName.bat"
-                .WindowStyle = ProcessWindowStyle.Normal
-                .Verb = "runas"
-            End With
+                Dim StartInfo As New ProcessStartInfo
+                Dim proc As New Process
+                With StartInfo
+                    .UseShellExecute = True
+                    .FileName = "fileName.bat"
+                    .WindowStyle = ProcessWindowStyle.Normal
+                    .Verb = "runas"
+                End With
 
-            proc = Process.Start(StartInfo)
+                proc = Process.Start(StartInfo)
+            Catch ex As Exception When TypeOf ex Is ComponentModel.Win32Exception OrElse TypeOf ex Is IOException OrElse TypeOf ex Is UnauthorizedAccessException
+                MsgBox(ex.Message, vbExclamation, "Settings not changed")
+            End Try
 
         End If
 
@@ -273,18 +284,22 @@ Public Class Form1
             sb.AppendLine("start /b """" cmd /c del ""%~f0""&exit /b")
             sb.AppendLine(":EOF")
 
-            System.IO.File.WriteAllText("fileName.bat", sb.ToString)
+            Try
+                System.IO.File.WriteAllText("fileName.bat", sb.ToString)
 
-            Dim StartInfo As New ProcessStartInfo
-            Dim proc As New Process
-            With StartInfo
-                .UseShellExecute = True
-                .FileName = "fileName.bat"
-                .WindowStyle = ProcessWindowStyle.Normal
-                .Verb = "runas"
-            End With
+                Dim StartInfo As New ProcessStartInfo
+                Dim proc As New Process
+                With StartInfo
+                    .UseShellExecute = True
+                    .FileName = "fileName.bat"
+                    .WindowStyle = ProcessWindowStyle.Normal
+                    .Verb = "runas"
+                End With
 
-            proc = Process.Start(StartInfo)
+                proc = Process.Start(StartInfo)
+            Catch ex As Exception When TypeOf ex Is ComponentModel.Win32Exception OrElse TypeOf ex Is IOException OrElse TypeOf ex Is UnauthorizedAccessException
+                MsgBox(ex.Message, vbExclamation, "Settings not changed")
+            End Try
 
         End If
     End Sub

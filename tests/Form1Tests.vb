@@ -29,12 +29,18 @@ Public Class Form1Tests
         GetType(Control).GetMethod(onEvent, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form.Controls(name), {EventArgs.Empty})
     End Sub
 
-    ''' <summary>Clicks the picture and gives the answer to the confirmation once it shows.</summary>
+    ''' <summary>Title of the box that reported a failure after the confirmation, if one showed.</summary>
+    Private reported As String
+
+    ''' <summary>Clicks the picture, gives the answer to the confirmation once it shows and closes a
+    ''' box that follows it.</summary>
     Private Function ClickAndAnswer(name As String, answer As DialogResult) As Exception
         Dim timer As New Timer With {.Interval = 50}
         AddHandler timer.Tick, Sub()
                                    For Each open As Form In Application.OpenForms
-                                       If open.Text = "Are you sure?" Then timer.Stop() : open.DialogResult = answer : Exit For
+                                       If open Is form OrElse open.DialogResult <> DialogResult.None Then Continue For
+                                       If open.Text <> "Are you sure?" Then reported = open.Text
+                                       open.DialogResult = If(open.Text = "Are you sure?", answer, DialogResult.OK) : Exit For
                                    Next
                                End Sub
         timer.Start()
@@ -79,8 +85,9 @@ Public Class Form1Tests
     <InlineData("PictureBox4", "199.85.126.20", "199.85.127.20")>
     <InlineData("PictureBox5", "199.85.126.30", "199.85.127.30")>
     Public Sub ConfirmingALevelWritesItsServersAndLaunchesTheScript(name As String, dns1 As String, dns2 As String)
-        ' No elevation prompt can be reached under Mono, so the launch raises Win32Exception.
-        Assert.IsType(Of Win32Exception)(ClickAndAnswer(name, DialogResult.Yes))
+        ' No elevation prompt can be reached under Mono, so the launch fails and the window says so.
+        Assert.Null(ClickAndAnswer(name, DialogResult.Yes))
+        Assert.Equal("Settings not changed", reported)
         Dim script = File.ReadAllText("fileName.bat")
         Assert.Contains("set DNS1=" & dns1, script)
         Assert.Contains("set DNS2=" & dns2, script)
@@ -90,10 +97,18 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub ConfirmingTheResetWritesTheDhcpScript()
-        Assert.IsType(Of Win32Exception)(ClickAndAnswer("PictureBox6", DialogResult.Yes))
+        Assert.Null(ClickAndAnswer("PictureBox6", DialogResult.Yes))
+        Assert.Equal("Settings not changed", reported)
         Dim script = File.ReadAllText("fileName.bat")
         Assert.Contains("netsh interface ip set dns name=""%%l"" dhcp", script)
         Assert.DoesNotContain("static", script)
+    End Sub
+
+    <Fact>
+    Public Sub AWorkingFolderThatCannotTakeTheScriptIsReported()
+        Environment.CurrentDirectory = "/proc"
+        Assert.Null(ClickAndAnswer("PictureBox5", DialogResult.Yes))
+        Assert.Equal("Settings not changed", reported)
     End Sub
 
     <Fact>
