@@ -60,7 +60,6 @@ Public Class Form1
                 System.IO.File.WriteAllText("fileName.bat", sb.ToString)
 
                 Dim StartInfo As New ProcessStartInfo
-                Dim proc As New Process
                 With StartInfo
                     ' Shell execute must be on for the "runas" verb to raise the elevation prompt.
                     ' Declining that prompt makes Process.Start throw a Win32Exception.
@@ -71,7 +70,7 @@ Public Class Form1
                 End With
 
                 ' Returns as soon as the script starts; the form does not wait for netsh to finish.
-                proc = Process.Start(StartInfo)
+                Process.Start(StartInfo)
             Catch ex As Exception When TypeOf ex Is ComponentModel.Win32Exception OrElse TypeOf ex Is IOException OrElse TypeOf ex Is UnauthorizedAccessException
                 MsgBox(ex.Message, vbExclamation, "Settings not changed")
             End Try
@@ -174,7 +173,6 @@ Public Class Form1
                 System.IO.File.WriteAllText("fileName.bat", sb.ToString)
 
                 Dim StartInfo As New ProcessStartInfo
-                Dim proc As New Process
                 With StartInfo
                     .UseShellExecute = True
                     .FileName = "fileName.bat"
@@ -182,7 +180,7 @@ Public Class Form1
                     .Verb = "runas"
                 End With
 
-                proc = Process.Start(StartInfo)
+                Process.Start(StartInfo)
             Catch ex As Exception When TypeOf ex Is ComponentModel.Win32Exception OrElse TypeOf ex Is IOException OrElse TypeOf ex Is UnauthorizedAccessException
                 MsgBox(ex.Message, vbExclamation, "Settings not changed")
             End Try
@@ -237,7 +235,6 @@ Public Class Form1
                 System.IO.File.WriteAllText("fileName.bat", sb.ToString)
 
                 Dim StartInfo As New ProcessStartInfo
-                Dim proc As New Process
                 With StartInfo
                     .UseShellExecute = True
                     .FileName = "fileName.bat"
@@ -245,7 +242,7 @@ Public Class Form1
                     .Verb = "runas"
                 End With
 
-                proc = Process.Start(StartInfo)
+                Process.Start(StartInfo)
             Catch ex As Exception When TypeOf ex Is ComponentModel.Win32Exception OrElse TypeOf ex Is IOException OrElse TypeOf ex Is UnauthorizedAccessException
                 MsgBox(ex.Message, vbExclamation, "Settings not changed")
             End Try
@@ -288,7 +285,6 @@ Public Class Form1
                 System.IO.File.WriteAllText("fileName.bat", sb.ToString)
 
                 Dim StartInfo As New ProcessStartInfo
-                Dim proc As New Process
                 With StartInfo
                     .UseShellExecute = True
                     .FileName = "fileName.bat"
@@ -296,7 +292,7 @@ Public Class Form1
                     .Verb = "runas"
                 End With
 
-                proc = Process.Start(StartInfo)
+                Process.Start(StartInfo)
             Catch ex As Exception When TypeOf ex Is ComponentModel.Win32Exception OrElse TypeOf ex Is IOException OrElse TypeOf ex Is UnauthorizedAccessException
                 MsgBox(ex.Message, vbExclamation, "Settings not changed")
             End Try
