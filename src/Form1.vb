@@ -16,11 +16,9 @@ Public Class Form1
     ''' they write.
     ''' </summary>
     Private Sub PictureBox3_Click(sender As Object, e As EventArgs) Handles PictureBox3.Click
-        Dim done As String
+        Dim done As MsgBoxResult
         Dim msgtxt As String
         msgtxt = "Are you sure you want to these settings?"
-        ' The MsgBoxResult is converted to String and compared with vbNo, so any answer other than
-        ' No goes on.
         done = MsgBox(msgtxt, vbYesNo, "Are you sure?")
 
         If done = vbNo Then
@@ -143,7 +141,7 @@ Public Class Form1
     ''' Reset option: returns each enabled adapter's DNS to DHCP instead of fixed servers.
     ''' </summary>
     Private Sub PictureBox6_Click(sender As Object, e As EventArgs) Handles PictureBox6.Click
-        Dim done As String
+        Dim done As MsgBoxResult
         Dim msgtxt As String
         msgtxt = "Are you sure you want to turn off and reset your DNS settings?"
         done = MsgBox(msgtxt, vbYesNo, "Are you sure?")
@@ -203,7 +201,7 @@ Public Class Form1
     End Sub
 
     Private Sub PictureBox4_Click(sender As Object, e As EventArgs) Handles PictureBox4.Click
-        Dim done As String
+        Dim done As MsgBoxResult
         Dim msgtxt As String
         msgtxt = "Are you sure you want to these settings?"
         done = MsgBox(msgtxt, vbYesNo, "Are you sure?")
@@ -252,7 +250,7 @@ Public Class Form1
     End Sub
 
     Private Sub PictureBox5_Click(sender As Object, e As EventArgs) Handles PictureBox5.Click
-        Dim done As String
+        Dim done As MsgBoxResult
         Dim msgtxt As String
         msgtxt = "Are you sure you want to these settings?"
         done = MsgBox(msgtxt, vbYesNo, "Are you sure?")
